@@ -244,7 +244,7 @@ Partial Public Class Insurance_Ins_AddProcRequest
         For i = 0 To detailsGrid.Rows.Count - 1
             visitno = CType(detailsGrid.Rows(i).FindControl("hdn_visit"), Label).Text
             doctorcode = CType(detailsGrid.Rows(i).FindControl("lbl_docode"), Label).Text
-            doctorNmae = detailsGrid.Rows(i).Cells(2).Text
+            doctorNmae = detailsGrid.Rows(i).Cells(3).Text
             selected = selected + 1
             RunScript("gotoemrpage('" + System.Web.HttpUtility.JavaScriptStringEncode(visitno) + "','" + System.Web.HttpUtility.JavaScriptStringEncode(doctorNmae) + "','" + System.Web.HttpUtility.JavaScriptStringEncode(doctorcode) + "');")
             Exit For
