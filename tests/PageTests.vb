@@ -67,6 +67,12 @@ Public Class PageTests
     End Sub
 
     <Fact>
+    Public Sub DoctorSuggestions()
+        Dim suggestions As String = New StreamReader(client.Send("/Insurance/DoctorSearch.ashx?term=sus").GetResponseStream()).ReadToEnd()
+        Assert.Equal("[{""label"":""SUSAN GEORGE"",""value"":""SUSAN GEORGE"",""code"":""D02""}]", suggestions)
+    End Sub
+
+    <Fact>
     Public Sub GoToFirstListedVisit()
         List()
         Assert.Contains("gotoemrpage('OP100','Dr.JOHN MATHEW','D01');", client.Click("btGoto"))

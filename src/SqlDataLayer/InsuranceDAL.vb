@@ -30,6 +30,12 @@ Namespace Cylaza.Sysatro.CAS.SqlDataLayer
                                 VisitParameters(patientNo, fromDate, toDate, doctorCode, visitType))
         End Function
 
+        ''' <summary>The doctors whose name holds the text, for the Doctor box's suggestions.</summary>
+        Public Function GetDoctorsByName(ByVal name As String) As DataTable
+            Return GetDataTable("SELECT DO_CODE, DOC_NAME FROM Doctor WHERE DOC_NAME LIKE '%' || @Name || '%' ORDER BY DOC_NAME",
+                                New Dictionary(Of String, Object) From {{"@Name", name}})
+        End Function
+
         Private Function VisitParameters(ByVal patientNo As String, ByVal fromDate As DateTime, ByVal toDate As DateTime, ByVal doctorCode As String, ByVal visitType As String) As Dictionary(Of String, Object)
             Return New Dictionary(Of String, Object) From {{"@PatientNo", patientNo}, {"@FromDate", fromDate}, {"@ToDate", toDate}, {"@DoctorCode", doctorCode}, {"@VisitType", visitType}}
         End Function
