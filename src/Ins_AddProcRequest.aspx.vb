@@ -67,6 +67,9 @@ Partial Public Class Insurance_Ins_AddProcRequest
                             ' Session("MobPat").
                             Me.divLbl_AdmitDate.InnerText = dtPatientInfo.Rows(0).Item("PTC_MOBILE")
                             Session("MobPat") = dtPatientInfo.Rows(0).Item("PTC_MOBILE")
+                        Else
+                            Me.divLbl_AdmitDate.InnerText = ""
+                            Session("MobPat") = Nothing
                         End If
                         ' Zero or null age parts are left out. For example, gender F, 2 years, 0
                         ' months and 5 days gives "F/2Y 5D".

@@ -36,8 +36,7 @@ Public Class PageTests
         Assert.Equal("F/2Y 5D", client.Text("divLbl_GenderAge"))
         Assert.Equal("9847012345", client.Text("divLbl_AdmitDate"))
         Assert.Equal("0000001234", client.Fields()("txtPatientIds"))
-        ' No mobile, and zero age parts left out.
-        client.Open()
+        ' The next patient on the same page: no mobile, and zero age parts left out.
         client.Click("btnSearch", "txtPatientIds", "5678")
         Assert.Equal("M/40Y 3M", client.Text("divLbl_GenderAge"))
         Assert.Equal("", client.Text("divLbl_AdmitDate"))
