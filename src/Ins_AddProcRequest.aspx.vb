@@ -29,7 +29,7 @@ Partial Public Class Insurance_Ins_AddProcRequest
     End Sub
     Protected Sub btnSearch_Click(sender As Object, e As EventArgs) Handles btnSearch.Click
         If Me.txtPatientIds.Value <> "" Then
-            LoadInPatientInfo(txtPatientIds.Value)
+            If Not LoadInPatientInfo(txtPatientIds.Value) Then Exit Sub
             ' The ID is normalised before binding, because the grid queries and the pt_no filter
             ' use the converted value.
             Me.txtPatientIds.Value = ptBll.PatientNumberConvert(Me.txtPatientIds.Value.Trim())
@@ -52,7 +52,8 @@ Partial Public Class Insurance_Ins_AddProcRequest
         Return True
     End Function
 
-    Private Sub LoadInPatientInfo(ByVal patientNo As String)
+    ''' <summary>False when the lookup fails: the details and the grid are then cleared.</summary>
+    Private Function LoadInPatientInfo(ByVal patientNo As String) As Boolean
         Try
             Dim ptBll As New PatientBLL
             Dim dtPatientInfo As New System.Data.DataTable
@@ -101,8 +102,17 @@ Partial Public Class Insurance_Ins_AddProcRequest
         Catch ex As Exception
             Dim objgenFun = New GenFunction
             objgenFun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            divLbl_PatientName.InnerText = ""
+            divLbl_GenderAge.InnerText = ""
+            divLbl_AdmitDate.InnerText = ""
+            hdnPatientNo.Value = ""
+            detailsGrid.DataSource = Nothing
+            detailsGrid.DataBind()
+            RunScript("ShowError('Warning','Failed to load patient details');SetDatatableForRepeater();$('#rmbType').trigger('change');")
+            Return False
         End Try
-    End Sub
+        Return True
+    End Function
     Private Sub RunScript(ByVal Script As String, Optional ByVal addScriptTag As Boolean = False)
         If addScriptTag Then
             ' When requested, the script is deferred to document ready and the type list's change
@@ -120,7 +130,7 @@ Partial Public Class Insurance_Ins_AddProcRequest
         If Me.txtPatientIds.Value = " " Or Me.txtPatientIds.Value = Nothing Then
             RunScript("ShowError('Warning','Please enter patient ID'); $('#rmbType').trigger('change');$('#txtPatientIds').focus();")
         Else
-            LoadInPatientInfo(Me.txtPatientIds.Value)
+            If Not LoadInPatientInfo(Me.txtPatientIds.Value) Then Exit Sub
             BindGridview()
             RunScript("$('#rmbType').trigger('change');")
         End If
