@@ -57,7 +57,7 @@ Partial Public Class Insurance_Ins_AddProcRequest
         Try
             Dim ptBll As New PatientBLL
             Dim dtPatientInfo As New System.Data.DataTable
-            Dim gender As String = ""
+            Dim genderAge As String = ""
             If patientNo <> "" Then
                 dtPatientInfo = ptBll.GetPatientById(ptBll.PatientNumberConvert(patientNo), "", "", "", "")
                 If Not (dtPatientInfo Is Nothing) AndAlso dtPatientInfo.Rows.Count > 0 Then
@@ -74,18 +74,18 @@ Partial Public Class Insurance_Ins_AddProcRequest
                         End If
                         ' Zero or null age parts are left out. For example, gender F, 2 years, 0
                         ' months and 5 days gives "F/2Y 5D".
-                        gender = gender & dtPatientInfo.Rows(0).Item("GENDER") + "/"
+                        genderAge = genderAge & dtPatientInfo.Rows(0).Item("GENDER") + "/"
                         If Not IsDBNull(dtPatientInfo.Rows(0).Item("PTN_YEARAGE")) AndAlso dtPatientInfo.Rows(0).Item("PTN_YEARAGE") > 0 Then
-                            gender = gender + dtPatientInfo.Rows(0).Item("PTN_YEARAGE").ToString + "Y "
+                            genderAge = genderAge + dtPatientInfo.Rows(0).Item("PTN_YEARAGE").ToString + "Y "
                         End If
                         If Not IsDBNull(dtPatientInfo.Rows(0).Item("PTN_MONTHAGE")) AndAlso dtPatientInfo.Rows(0).Item("PTN_MONTHAGE") > 0 Then
-                            gender = gender + dtPatientInfo.Rows(0).Item("PTN_MONTHAGE").ToString + "M "
+                            genderAge = genderAge + dtPatientInfo.Rows(0).Item("PTN_MONTHAGE").ToString + "M "
                         End If
                         If Not IsDBNull(dtPatientInfo.Rows(0).Item("PTN_DAYAGE")) AndAlso dtPatientInfo.Rows(0).Item("PTN_DAYAGE") > 0 Then
-                            gender = gender + dtPatientInfo.Rows(0).Item("PTN_DAYAGE").ToString + "D"
+                            genderAge = genderAge + dtPatientInfo.Rows(0).Item("PTN_DAYAGE").ToString + "D"
                         End If
-                        divLbl_GenderAge.InnerText = gender
-                        Session("genderAge") = gender
+                        divLbl_GenderAge.InnerText = genderAge
+                        Session("genderAge") = genderAge
                         divLbl_PatientName.InnerText = dtPatientInfo.Rows(0).Item("PTC_PTNAME")
                         Session("PatName") = dtPatientInfo.Rows(0).Item("PTC_PTNAME")
                         ' hdnPatientNo holds PT_NO from the lookup row, not the text typed by the
@@ -248,7 +248,7 @@ Partial Public Class Insurance_Ins_AddProcRequest
     Protected Sub btGoto_Click(sender As Object, e As EventArgs) Handles btGoto.Click
         Dim selected As Integer = 0
         Dim i As Integer = 0
-        Dim doctorNmae As String
+        Dim doctorName As String
         Dim doctorcode As String
         Dim visitno As String
 
@@ -257,9 +257,9 @@ Partial Public Class Insurance_Ins_AddProcRequest
         For i = 0 To detailsGrid.Rows.Count - 1
             visitno = CType(detailsGrid.Rows(i).FindControl("hdn_visit"), Label).Text
             doctorcode = CType(detailsGrid.Rows(i).FindControl("lbl_docode"), Label).Text
-            doctorNmae = detailsGrid.Rows(i).Cells(3).Text
+            doctorName = detailsGrid.Rows(i).Cells(3).Text
             selected = selected + 1
-            RunScript("gotoemrpage('" + System.Web.HttpUtility.JavaScriptStringEncode(visitno) + "','" + System.Web.HttpUtility.JavaScriptStringEncode(doctorNmae) + "','" + System.Web.HttpUtility.JavaScriptStringEncode(doctorcode) + "');")
+            RunScript("gotoemrpage('" + System.Web.HttpUtility.JavaScriptStringEncode(visitno) + "','" + System.Web.HttpUtility.JavaScriptStringEncode(doctorName) + "','" + System.Web.HttpUtility.JavaScriptStringEncode(doctorcode) + "');")
             Exit For
         Next
         ' This is reached only when the grid has no rows.
