@@ -219,10 +219,7 @@ Partial Public Class Insurance_Ins_AddProcRequest
 
                         If Not (isAllProc) Then
 
-                            ' Every data row's template must contain btnSelect as an
-                            ' HtmlInputButton. Otherwise the cast fails and the catch below
-                            ' reports a load failure.
-                            CType(detailsGrid.Rows(i).FindControl("btnSelect"), HtmlInputButton).Visible = False
+                            detailsGrid.Rows(i).FindControl("btnSelect").Visible = False
                         End If
 
                     End If

@@ -50,8 +50,7 @@ INSERT INTO ProcedureRequest VALUES (1, 'OP101', '2026-12-12', 'Requested'), (2,
         Do
             Threading.Thread.Sleep(500)
             Try
-                Dim response = CType(CType(WebRequest.Create(BaseUrl & "/Login.aspx"), HttpWebRequest).GetResponse(), HttpWebResponse)
-                response.Close()
+                WebRequest.Create(BaseUrl & "/Login.aspx").GetResponse().Close()
                 Exit Do
             Catch ex As WebException When ex.Response IsNot Nothing
                 Exit Do
