@@ -547,7 +547,6 @@ Namespace ASP
             Dim field As BoundField = New BoundField()
             field.DataField = "Slno"
             field.HeaderText = "Sl#"
-            field.HeaderStyle.HorizontalAlign = HorizontalAlign.Left
             __BuildControl__control19(field.HeaderStyle)
             Return field
         End Function
@@ -562,7 +561,6 @@ Namespace ASP
             Dim field As BoundField = New BoundField()
             field.DataField = "Vsc_slno"
             field.HeaderText = "IP #"
-            field.HeaderStyle.HorizontalAlign = HorizontalAlign.Left
             __BuildControl__control21(field.HeaderStyle)
             Return field
         End Function
@@ -577,7 +575,6 @@ Namespace ASP
             Dim field As BoundField = New BoundField()
             field.DataField = "Vsd_date"
             field.HeaderText = "Visit Date"
-            field.HeaderStyle.HorizontalAlign = HorizontalAlign.Left
             __BuildControl__control23(field.HeaderStyle)
             Return field
         End Function
@@ -592,7 +589,6 @@ Namespace ASP
             Dim field As BoundField = New BoundField()
             field.DataField = "Doc_name"
             field.HeaderText = "Doctor"
-            field.HeaderStyle.HorizontalAlign = HorizontalAlign.Left
             __BuildControl__control25(field.HeaderStyle)
             Return field
         End Function
@@ -607,7 +603,6 @@ Namespace ASP
             Dim field As BoundField = New BoundField()
             field.DataField = "TPA_name"
             field.HeaderText = "TPA"
-            field.HeaderStyle.HorizontalAlign = HorizontalAlign.Left
             __BuildControl__control27(field.HeaderStyle)
             Return field
         End Function
@@ -622,7 +617,6 @@ Namespace ASP
             Dim field As BoundField = New BoundField()
             field.DataField = "Inc_desc"
             field.HeaderText = "Insurance"
-            field.HeaderStyle.HorizontalAlign = HorizontalAlign.Left
             __BuildControl__control29(field.HeaderStyle)
             Return field
         End Function
@@ -637,7 +631,6 @@ Namespace ASP
             Dim field As BoundField = New BoundField()
             field.DataField = "poc_name"
             field.HeaderText = "Policy"
-            field.HeaderStyle.HorizontalAlign = HorizontalAlign.Left
             __BuildControl__control31(field.HeaderStyle)
             Return field
         End Function
@@ -657,10 +650,6 @@ Namespace ASP
             Dim field As BoundField = New BoundField()
             field.DataField = "Status"
             field.HeaderText = "Status"
-            field.HeaderStyle.HorizontalAlign = HorizontalAlign.Left
-            ' The call below sets the same class on ItemStyle again, so the final value is still
-            ' "active".
-            field.ItemStyle.CssClass = "active"
             __BuildControl__control33(field.HeaderStyle)
             __BuildControl__control34(field.ItemStyle)
             Return field
