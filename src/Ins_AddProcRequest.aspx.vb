@@ -301,7 +301,7 @@ Partial Public Class Insurance_Ins_AddProcRequest
         ClearData()
     End Sub
 
-    Function ClearData()
+    Sub ClearData()
         btSave.Enabled = True
         txtPatientIds.Value = ""
 
@@ -318,7 +318,7 @@ Partial Public Class Insurance_Ins_AddProcRequest
         rmbType.SelectedValue = "O"
         rmbShowType.SelectedValue = "V"
         RunScript("SetDatatableForRepeater();")
-    End Function
+    End Sub
     ''' <summary>
     ''' Set table's thead and tfoot tag
     ''' </summary>
