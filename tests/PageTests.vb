@@ -1,12 +1,10 @@
-''' <summary>One test a job, through the real page on the real host.</summary>
+''' <summary>One test for each thing the screen does, through the real page on the real host.</summary>
 <Collection("App")>
 Public Class PageTests
 
-    Private ReadOnly fixture As AppFixture
     Private ReadOnly client As PageClient
 
     Public Sub New(ByVal fixture As AppFixture)
-        Me.fixture = fixture
         client = New PageClient(fixture)
     End Sub
 

@@ -1,4 +1,4 @@
-''' <summary>The rules that the jobs rest on, in-process where they live.</summary>
+''' <summary>The rules that the screen rests on, in-process where they live.</summary>
 <Collection("App")>
 Public Class RuleTests
 
